@@ -213,6 +213,7 @@ Public Class TTRecorder
             rbtnTimerOff.Checked = True
             rbtnTimerOn.Checked = False
         End If
+        cmbTimerSetting.Enabled = TTRSettings.TimerEnable
         lblTimer1.Enabled = TTRSettings.TimerEnable
         lblTimer2.Enabled = TTRSettings.TimerEnable
 
@@ -404,6 +405,9 @@ Public Class TTRecorder
         ' drops back.
         GlobalDeleteAtom(HotKeyRec)
         GlobalDeleteAtom(HotKeyStop)
+        ' Takes the icon out of the tray before the form goes, so that no tray window is left to
+        ' be removed during shutdown.
+        NotifyIconTTRec.Visible = False
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As Message)
