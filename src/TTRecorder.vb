@@ -54,9 +54,9 @@ Public Class TTRecorder
             ' If the file is missing or unreadable, the exception is swallowed and the defaults
             ' from New Settings stay in use. The encoding matches the BOM-less UTF-8 used in
             ' SerializeSettings.
-            Dim reader As New System.IO.StreamReader(SettingFileName, New System.Text.UTF8Encoding(False))
-            TTRSettings = DirectCast(Serializer.Deserialize(reader), Settings)
-            reader.Close()
+            Using reader As New System.IO.StreamReader(SettingFileName, New System.Text.UTF8Encoding(False))
+                TTRSettings = DirectCast(Serializer.Deserialize(reader), Settings)
+            End Using
         Catch ex As Exception
 
         End Try
