@@ -47,6 +47,7 @@ Public Class TTRecorder
         If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
             MessageBox.Show("既に起動されています。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Close()
+            Exit Sub
         End If
 
         Dim Serializer As New XmlSerializer(GetType(Settings))

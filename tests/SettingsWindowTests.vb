@@ -20,6 +20,37 @@ Public Class SettingsWindowTests
     End Sub
 
     <Fact>
+    Public Sub ASecondStartShowsTheErrorAndClosesWithoutFailing()
+        ' A process under this one's name stands for the program that already runs.
+        Dim running As String = Path.Combine(NewFolder(), Process.GetCurrentProcess.ProcessName)
+        File.Copy("/bin/sleep", running)
+        Dim other As Process = Process.Start(running, "60")
+        Dim failures As New List(Of Exception)
+        Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(sender, e) failures.Add(e.Exception)
+        Dim title As String = Nothing
+        Dim dismiss As New Timer With {.Interval = 100}
+        AddHandler dismiss.Tick, Sub()
+                                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f IsNot TTRecorder)
+                                     If box IsNot Nothing Then title = box.Text : box.Close()
+                                 End Sub
+        AddHandler Application.ThreadException, onFailure
+        Dim form As New TTRecorder()
+        Try
+            dismiss.Start()
+            form.Show()
+        Catch ex As ObjectDisposedException
+            ' Mono's Form goes on to show the form that its Load has closed.
+        Finally
+            dismiss.Dispose()
+            RemoveHandler Application.ThreadException, onFailure
+            other.Kill()
+        End Try
+        Assert.Equal("エラー", title)
+        Assert.Empty(failures)
+        Assert.True(form.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub StartShowsTheSavedSettingsInTheWindow()
         Dim saved As New Settings With {.Folder = NewFolder(), .RecHotKey_Ctrl = False, .RecHotKey_Shift = False,
             .RecHotKey_Alt = True, .RecHotKey_Win = True, .RecHotKey_Key = Keys.D7,
